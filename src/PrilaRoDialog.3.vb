@@ -77,7 +77,7 @@ Partial Public Class PrilaRoDialog
 
          ' If the shared file is missing or unreadable, the program types embedded in the mapping
          ' stay in use.
-         If Something(commonPath) AndAlso File.Exists(Path.Combine(commonPath, "RenvetecDoorFrame_Config.xml")) Then
+         If IsSomething(commonPath) AndAlso File.Exists(Path.Combine(commonPath, "RenvetecDoorFrame_Config.xml")) Then
             Try
                ConfigurationData.ReadXml(Path.Combine(commonPath, "RenvetecDoorFrame_Config.xml"))
             Catch ex As Exception
@@ -126,7 +126,7 @@ Partial Public Class PrilaRoDialog
 
          ' Send stays disabled when this is Nothing. Close is always enabled at the end.
          If IsNotNothing(configuration) Then
-            NoteTextBox.Text = GetValue(purchaseOrder, "Note", 1)
+            NoteTextBox.Text = Utility.GetValue(purchaseOrder, "Note", 1)
 
             StatusListBox.Items.Add("     Successful")
             StatusListBox.Items.Add("")
@@ -186,7 +186,7 @@ Partial Public Class PrilaRoDialog
          ' The configuration is saved only when program types changed and the common folder
          ' exists. The EDI file is created either way.
          If IsNotNothing(RenvetecDoorFrameXmlMappingData.ProgramType.GetChanges) AndAlso
-                  Something(commonPath) AndAlso Directory.Exists(commonPath) Then
+                  IsSomething(commonPath) AndAlso Directory.Exists(commonPath) Then
             Dim xmlConfigurationFile As New XmlDocument
             Dim rootNode As XmlElement
             Dim programTypesElement As XmlElement
@@ -239,7 +239,7 @@ Partial Public Class PrilaRoDialog
          StatusListBox.Items.Add("")
          StatusListBox.Items.Add("     There was an error creating the " & EdiType.ToString & " EDI file")
          StatusListBox.Items.Add("")
-         If Something(ex.Message) Then
+         If IsSomething(ex.Message) Then
             ' Each line of a multi-line message becomes its own list entry.
             For Each sLine As String In Split(ex.Message, vbCrLf, StringSplitOptions.None)
                StatusListBox.Items.Add(sLine)

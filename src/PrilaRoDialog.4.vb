@@ -382,12 +382,12 @@ Partial Public Class PrilaRoDialog
 
 
 						If My.Settings.UseTest Then
-							Using renvetecService As New RenvetecTestServiceReference.RaldevexDOTServiceClient(ServerName, New EndpointAddress("https://ws01test.raldevex.com/RaldevexDOTService.svc"))
+							Using renvetecService As New RenvetecTestServiceReference.RaldevexDOTServiceClient(ServerName, New EndpointAddress(My.Settings.RenvetecTestAddress))
 								' The in-memory document is sent as a string, not the saved file.
 								returnedXml = renvetecService.ProcessXML(xmlDoc.OuterXml)
 							End Using
 						Else
-							Using renvetecService As New RenvetecProductionServiceReference.RaldevexDOTServiceClient(ServerName, New EndpointAddress("https://ws01.raldevex.com/RaldevexDOTService.svc"))
+							Using renvetecService As New RenvetecProductionServiceReference.RaldevexDOTServiceClient(ServerName, New EndpointAddress(My.Settings.RenvetecProductionAddress))
 								returnedXml = renvetecService.ProcessXML(xmlDoc.OuterXml)
 							End Using
 						End If

@@ -118,8 +118,8 @@ Partial Public Class PrilaRoDialog
             Select Case productType
               Case ProductType.Frame
                 Dim height As Decimal = 0
-                IsDecimal(GetValue(ediProductFrame, "Height", 1, "EdiProductId = " & ediProductId.ToString,, "0"), height)
-                If (IsDecimal(GetValue(ediProductFrame, "Width", 1, "EdiProductId = " & ediProductId.ToString,, "0"), width)) Then
+                IsDecimal(Utility.GetValue(ediProductFrame, "Height", 1, "EdiProductId = " & ediProductId.ToString, Nothing, "0"), height)
+                If (IsDecimal(Utility.GetValue(ediProductFrame, "Width", 1, "EdiProductId = " & ediProductId.ToString, Nothing, "0"), width)) Then
                   ' A frame's width is written only when 2408 has a value or the stored height is
                   ' positive. Otherwise "0" stays, because the Height case below sends the width
                   ' out as the height instead.
@@ -163,8 +163,8 @@ Partial Public Class PrilaRoDialog
             Select Case productType
               Case ProductType.Frame
                 Dim width As Decimal = 0
-                IsDecimal(GetValue(ediProductFrame, "Width", 1, "EdiProductId = " & ediProductId.ToString,, "0"), width)
-                IsDecimal(GetValue(ediProductFrame, "Height", 1, "EdiProductId = " & ediProductId.ToString,, "0"), height)
+                IsDecimal(Utility.GetValue(ediProductFrame, "Width", 1, "EdiProductId = " & ediProductId.ToString, Nothing, "0"), width)
+                IsDecimal(Utility.GetValue(ediProductFrame, "Height", 1, "EdiProductId = " & ediProductId.ToString, Nothing, "0"), height)
                 ' For a frame with no value for 2408, a positive width and no positive height, the
                 ' width is written as the height. The Width case above writes "0" for that same
                 ' frame, so the two conditions must be changed together. For example, width 900
@@ -208,12 +208,12 @@ Partial Public Class PrilaRoDialog
           ' gives "Y", so NetWidth is written and NominalWidth is skipped.
           If (productType = ProductType.Door _
               AndAlso getValue(911, ediProductId, SpecialProcessing.NetSize, Converter.None,
-                               IIf(CBool(GetValue(ediProductDoor, "IsNetSize", 1, "EdiProductId = " & ediProductId.ToString, "", "False")), "Y", "N"),
+                               IIf(CBool(Utility.GetValue(ediProductDoor, "IsNetSize", 1, "EdiProductId = " & ediProductId.ToString, "", "False")), "Y", "N"),
                                productType) _
               = IIf(DirectCast(mappingRow(SpecialProcessingIdColName), SpecialProcessing) = SpecialProcessing.NominalWidth, "N", "Y")) Then
             Dim width As String = "0"
             Dim fwidth As Decimal = 0
-            If (IsDecimal(GetValue(ediProductDoor, "Width", 1, "EdiProductId = " & ediProductId.ToString,, "0"), fwidth)) Then
+            If (IsDecimal(Utility.GetValue(ediProductDoor, "Width", 1, "EdiProductId = " & ediProductId.ToString, Nothing, "0"), fwidth)) Then
               width = MillimetersToInches(fwidth)
             End If
             XmlHelper.AddTextElement(xmlDoc, element, mappingRow(TagNameColName).ToString, width, "0")
@@ -225,12 +225,12 @@ Partial Public Class PrilaRoDialog
           ' "N", and NetHeight only when it is "Y".
           If (productType = ProductType.Door _
               AndAlso getValue(911, ediProductId, SpecialProcessing.NetSize, Converter.None,
-                               IIf(CBool(GetValue(ediProductDoor, "IsNetSize", 1, "EdiProductId = " & ediProductId.ToString, "", "False")), "Y", "N"),
+                               IIf(CBool(Utility.GetValue(ediProductDoor, "IsNetSize", 1, "EdiProductId = " & ediProductId.ToString, "", "False")), "Y", "N"),
                                productType) _
               = IIf(DirectCast(mappingRow(SpecialProcessingIdColName), SpecialProcessing) = SpecialProcessing.NominalHeight, "N", "Y")) Then
             Dim height As String = "0"
             Dim fheight As Decimal = 0
-            If (IsDecimal(GetValue(ediProductDoor, "Height", 1, "EdiProductId = " & ediProductId.ToString,, "0"), fheight)) Then
+            If (IsDecimal(Utility.GetValue(ediProductDoor, "Height", 1, "EdiProductId = " & ediProductId.ToString, Nothing, "0"), fheight)) Then
               height = MillimetersToInches(fheight)
             End If
             XmlHelper.AddTextElement(xmlDoc, element, mappingRow(TagNameColName).ToString, height, "0")
@@ -299,7 +299,7 @@ Partial Public Class PrilaRoDialog
             XmlHelper.AddTextElement(xmlDoc,
                                      element,
                                      mappingRow(TagNameColName).ToString(),
-                                     getValue(2145, ediProductId, GetValue(mappingRow, "DefaultValue"), productType))
+                                     getValue(2145, ediProductId, Utility.GetValue(mappingRow, "DefaultValue"), productType))
           End If
 
         'Special Processing 63-85: Undersize Door Clearances
@@ -324,7 +324,7 @@ Partial Public Class PrilaRoDialog
             XmlHelper.AddTextElement(xmlDoc,
                                      element,
                                      mappingRow(TagNameColName).ToString,
-                                     GetValue(ediProductElevation, "Elevation", 1, "EdiProductId = " & ediProductId.ToString,, Nothing))
+                                     Utility.GetValue(ediProductElevation, "Elevation", 1, "EdiProductId = " & ediProductId.ToString, Nothing, Nothing))
           End If
 
         'Special Processing 280: Finish Hardware Prep Data
@@ -393,7 +393,7 @@ Partial Public Class PrilaRoDialog
                                                                                                                                                        .e = e,
                                                                                                                                                        .ediProductFrameComponentPrepEdiPositionRow = ediProductFrameComponentPrepEdiPositionRow
                                                                                                                                                      }) _
-                                                                                                                    .Where(Function(e) ediProductId = e.e.ediProductFrameRow.Field(Of Integer)("EdiProductId"))
+                                                                                                                    .Where(Function(e) ediProductId = e.e.e.ediProductFrameRow.Field(Of Integer)("EdiProductId"))
                 ' Each frame component prep is listed once, however many position rows it has.
                 ediPrepIds = (From e In ediProductFrameList_ediProductFrameComponentList_ediProductFrameComponentPrepList_ediProductFrameComponentPrepEdiPositionList
                               Select e.e.ediProductFrameComponentPrepRow.Field(Of Integer)("EdiProductFrameComponentPrepId")).Distinct.ToList()
@@ -425,7 +425,7 @@ Partial Public Class PrilaRoDialog
             If (IsSomething(ediPrepIds)) Then
               ' Manufacturer comes from the first current product row with this id and is "" when
               ' there is none. The same value is passed for every prep.
-              Dim manufacturer As String = GetValue(CurrentRows(ediProduct).Where(Function(e) ediProductId = e.Field(Of Integer)("EdiProductId")).FirstOrDefault(), "Manufacturer", "")
+              Dim manufacturer As String = Utility.GetValue(CurrentRows(ediProduct).Where(Function(e) ediProductId = e.Field(Of Integer)("EdiProductId")).FirstOrDefault(), "Manufacturer", "")
               For Each ediPrepId As Integer In ediPrepIds
                 processOrderLineDataPrep(xmlDoc, element, mappingRow, ediPrepId, productType, manufacturer)
               Next
@@ -518,7 +518,7 @@ Partial Public Class PrilaRoDialog
               End If
             End If
             XmlHelper.AddTextElement(xmlDoc, element, mappingRow(TagNameColName).ToString,
-                                     throatValue, GetValue(mappingRow, "DefaultValue"))
+                                     throatValue, Utility.GetValue(mappingRow, "DefaultValue"))
           End If
 
         'Special Processing 342: Frame Head Face
@@ -528,7 +528,7 @@ Partial Public Class PrilaRoDialog
             ' row's DefaultValue is the last resort.
             XmlHelper.AddTextElement(xmlDoc, element, mappingRow(TagNameColName).ToString,
                                      getValue(2389, ediProductId, getValue(2151, ediProductId, Nothing, productType), productType),
-                                     GetValue(mappingRow, "DefaultValue"))
+                                     Utility.GetValue(mappingRow, "DefaultValue"))
           End If
 
         'Special Processing 344: Special Product Information
@@ -642,7 +642,7 @@ Partial Public Class PrilaRoDialog
                                                                                                                                                      .e = e,
                                                                                                                                                      .ediProductFrameComponentPrepEdiPositionRow = ediProductFrameComponentPrepEdiPositionRow
                                                                                                                                                     }) _
-                                                                                                                                               .Where(Function(e) ediProductId = e.e.ediProductFrameRow.Field(Of Integer)("EdiProductId") _
+                                                                                                                                               .Where(Function(e) ediProductId = e.e.e.ediProductFrameRow.Field(Of Integer)("EdiProductId") _
                                                                                                                                                       AndAlso Not (e.ediProductFrameComponentPrepEdiPositionRow.Field(Of String)("Value") Is Nothing))
               Dim dList3 = ediProductFrameList_ediProductFrameComponentList_ediProductFrameCOmponentPrepList_ediProductFrameComponentPrepEdiPositionList _
                             .Select(Function(e) (e.e.ediProductFrameComponentPrepRow.Field(Of String)("Description") & ": " & e.ediProductFrameComponentPrepEdiPositionRow.Field(Of String)("Value"))) _

@@ -29,7 +29,7 @@ Partial Public Class PrilaRoDialog
 
 					'*** Check for a matching EDI position defined at the prep level
 					If Utility.IsNotNothing(ediProductDoorPrepEdiPosition) Then
-						' Only products with a ProdEdiPositionId take part. When several prep rows
+						' Only rows of this line's product take part. When several prep rows
 						' match, the Order By makes First return the one with the lowest
 						' EdiProductDoorPrepId.
 						values = From ediProductDoorRow In ediProductDoor
@@ -39,7 +39,7 @@ Partial Public Class PrilaRoDialog
 						 Join ediProductDoorPrepEdiPositionRow In ediProductDoorPrepEdiPosition
 						 On ediProductDoorPrepRow.Field(Of Integer)("EdiProductDoorPrepId") Equals _
 						 ediProductDoorPrepEdiPositionRow.Field(Of Integer)("EdiProductDoorPrepId")
-						 Where Utility.IsNotNothing(ediProductDoorRow.Field(Of Integer?)("ProdEdiPositionId")) AndAlso _
+						 Where ediProductDoorRow.Field(Of Integer)("EdiProductId") = ediProductId AndAlso _
 						 ediProductDoorPrepEdiPositionRow.Field(Of Integer)("EdiPositionId") = ediPositionId
 						 Order By ediProductDoorPrepEdiPositionRow.Field(Of Integer)("EdiProductDoorPrepId")
 						 Select ediProductDoorPrepEdiPositionRow.Field(Of String)("Value")
@@ -57,7 +57,7 @@ Partial Public Class PrilaRoDialog
 						 Join ediProductDoorEdiPositionRow In ediProductDoorEdiPosition
 						 On ediProductDoorRow.Field(Of Integer)("EdiProductDoorId") Equals _
 						 ediProductDoorEdiPositionRow.Field(Of Integer)("EdiProductDoorId")
-						 Where Utility.IsNotNothing(ediProductDoorRow.Field(Of Integer?)("ProdEdiPositionId")) AndAlso _
+						 Where ediProductDoorRow.Field(Of Integer)("EdiProductId") = ediProductId AndAlso _
 						 ediProductDoorEdiPositionRow.Field(Of Integer)("EdiPositionId") = ediPositionId
 						 Order By ediProductDoorEdiPositionRow.Field(Of Integer)("EdiProductDoorId")
 						 Select ediProductDoorEdiPositionRow.Field(Of String)("Value")
@@ -85,7 +85,7 @@ Partial Public Class PrilaRoDialog
 						 Join ediProductFrameComponentPrepEdiPositionRow In ediProductFrameComponentPrepEdiPosition
 						 On ediProductFrameComponentPrepRow.Field(Of Integer)("EdiProductFrameComponentPrepId") Equals _
 						 ediProductFrameComponentPrepEdiPositionRow.Field(Of Integer)("EdiProductFrameComponentPrepId")
-						 Where Utility.IsNotNothing(ediProductFrameRow.Field(Of Integer?)("ProdEdiPositionId")) AndAlso _
+						 Where ediProductFrameRow.Field(Of Integer)("EdiProductId") = ediProductId AndAlso _
 						 ediProductFrameComponentPrepEdiPositionRow.Field(Of Integer)("EdiPositionId") = ediPositionId
 						 Order By ediProductFrameComponentPrepEdiPositionRow.Field(Of Integer)("EdiProductFrameComponentPrepId")
 						 Select ediProductFrameComponentPrepEdiPositionRow.Field(Of String)("Value")
@@ -103,7 +103,7 @@ Partial Public Class PrilaRoDialog
 						 Join ediProductFrameEdiPositionRow In ediProductFrameEdiPosition
 						 On ediProductFrameRow.Field(Of Integer)("EdiProductFrameId") Equals _
 						 ediProductFrameEdiPositionRow.Field(Of Integer)("EdiProductFrameId")
-						 Where Utility.IsNotNothing(ediProductFrameRow.Field(Of Integer?)("ProdEdiPositionId")) AndAlso _
+						 Where ediProductFrameRow.Field(Of Integer)("EdiProductId") = ediProductId AndAlso _
 						 ediProductFrameEdiPositionRow.Field(Of Integer)("EdiPositionId") = ediPositionId
 						 Order By ediProductFrameEdiPositionRow.Field(Of Integer)("EdiProductFrameId")
 						 Select ediProductFrameEdiPositionRow.Field(Of String)("Value")
@@ -124,7 +124,7 @@ Partial Public Class PrilaRoDialog
 						 Join ediProductFrameComponentEdiPositionRow In ediProductFrameComponentEdiPosition
 						 On ediProductFrameComponentRow.Field(Of Integer)("EdiProductFrameComponentId") Equals _
 						 ediProductFrameComponentEdiPositionRow.Field(Of Integer)("EdiProductFrameComponentId")
-						 Where Utility.IsNotNothing(ediProductFrameRow.Field(Of Integer?)("ProdEdiPositionId")) AndAlso _
+						 Where ediProductFrameRow.Field(Of Integer)("EdiProductId") = ediProductId AndAlso _
 						 ediProductFrameComponentEdiPositionRow.Field(Of Integer)("EdiPositionId") = ediPositionId
 						 Order By ediProductFrameComponentEdiPositionRow.Field(Of Integer)("EdiProductFrameComponentId")
 						 Select ediProductFrameComponentEdiPositionRow.Field(Of String)("Value")
@@ -148,7 +148,7 @@ Partial Public Class PrilaRoDialog
 						 Join ediProductElevationPrepPartEdiPositionRow In ediProductElevationPrepPartEdiPosition
 						 On ediProductElevationPrepPartRow.Field(Of Integer)("EdiProductElevationPrepPartId") Equals _
 						 ediProductElevationPrepPartEdiPositionRow.Field(Of Integer)("EdiProductElevationPrepPartId")
-						 Where Utility.IsNotNothing(ediProductElevationRow.Field(Of Integer?)("ProdEdiPositionId")) AndAlso _
+						 Where ediProductElevationRow.Field(Of Integer)("EdiProductId") = ediProductId AndAlso _
 						 ediProductElevationPrepPartEdiPositionRow.Field(Of Integer)("EdiPositionId") = ediPositionId
 						 Order By ediProductElevationPrepPartEdiPositionRow.Field(Of Integer)("EdiProductElevationPrepPartId")
 						 Select ediProductElevationPrepPartEdiPositionRow.Field(Of String)("Value")
@@ -168,7 +168,7 @@ Partial Public Class PrilaRoDialog
 						 Join ediProductElevationComponentEdiPositionRow In ediProductElevationComponentEdiPosition
 						 On ediProductElevationComponentRow.Field(Of Integer)("EdiProductElevationComponentId") Equals _
 						 ediProductElevationComponentEdiPositionRow.Field(Of Integer)("EdiProductElevationComponentId")
-						 Where Utility.IsNotNothing(ediProductElevationRow.Field(Of Integer?)("ProdEdiPositionId")) AndAlso _
+						 Where ediProductElevationRow.Field(Of Integer)("EdiProductId") = ediProductId AndAlso _
 						 ediProductElevationComponentEdiPositionRow.Field(Of Integer)("EdiPositionId") = ediPositionId
 						 Order By ediProductElevationComponentEdiPositionRow.Field(Of Integer)("EdiProductElevationComponentId")
 						 Select ediProductElevationComponentEdiPositionRow.Field(Of String)("Value")
@@ -189,7 +189,7 @@ Partial Public Class PrilaRoDialog
 						 Join ediProductPartEdiPositionRow In ediProductPartEdiPosition
 						 On ediProductPartRow.Field(Of Integer)("EdiProductPartId") Equals _
 						 ediProductPartEdiPositionRow.Field(Of Integer)("EdiProductPartId")
-						 Where Utility.IsNotNothing(ediProductPartRow.Field(Of Integer?)("ProdEdiPositionId")) AndAlso _
+						 Where ediProductPartRow.Field(Of Integer)("EdiProductId") = ediProductId AndAlso _
 						 ediProductPartEdiPositionRow.Field(Of Integer)("EdiPositionId") = ediPositionId
 						 Order By ediProductPartEdiPositionRow.Field(Of Integer)("EdiProductPartId")
 						 Select ediProductPartEdiPositionRow.Field(Of String)("Value")

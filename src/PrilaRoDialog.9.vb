@@ -192,4 +192,68 @@ Partial Public Class PrilaRoDialog
 
     End Class
 
+    ''' <summary>
+    ''' The joined rows that ah tests: each pairs a row, or an earlier join, with the row joined to it.
+    ''' Only the fields that ah reads are kept.
+    ''' </summary>
+    Friend NotInheritable Class g(Of T0, T1)
+        Public ediProductDoorRow As T0
+    End Class
+
+    Friend NotInheritable Class h(Of T0, T1)
+        Public vi As T0
+        Public ediProductDoorPrepEdiPositionRow As T1
+    End Class
+
+    Friend NotInheritable Class r(Of T0, T1)
+        Public ediProductDoorRow As T0
+        Public ediProductDoorEdiPositionRow As T1
+    End Class
+
+    Friend NotInheritable Class i(Of T0, T1)
+        Public ediProductFrameRow As T0
+    End Class
+
+    Friend NotInheritable Class j(Of T0, T1)
+        Public vj As T0
+    End Class
+
+    Friend NotInheritable Class k(Of T0, T1)
+        Public vk As T0
+        Public ediProductFrameComponentPrepEdiPositionRow As T1
+    End Class
+
+    Friend NotInheritable Class u(Of T0, T1)
+        Public ediProductFrameRow As T0
+        Public ediProductFrameEdiPositionRow As T1
+    End Class
+
+    Friend NotInheritable Class v(Of T0, T1)
+        Public vm As T0
+        Public ediProductFrameComponentEdiPositionRow As T1
+    End Class
+
+    Friend NotInheritable Class l(Of T0, T1)
+        Public ediProductElevationRow As T0
+    End Class
+
+    Friend NotInheritable Class m(Of T0, T1)
+        Public vl As T0
+        Public ediProductElevationPrepPartEdiPositionRow As T1
+    End Class
+
+    Friend NotInheritable Class x(Of T0, T1)
+        Public ediProductElevationRow As T0
+    End Class
+
+    Friend NotInheritable Class y(Of T0, T1)
+        Public vn As T0
+        Public ediProductElevationComponentEdiPositionRow As T1
+    End Class
+
+    Friend NotInheritable Class z(Of T0, T1)
+        Public ediProductPartRow As T0
+        Public ediProductPartEdiPositionRow As T1
+    End Class
+
 End Class
