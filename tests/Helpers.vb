@@ -49,7 +49,9 @@ Public Module Helpers
     ''' <summary>Writes the order as Dalmeno exports it, with its inline schema, and returns its path.</summary>
     Public Function Save(order As DataSet) As String
         Dim fileName As String = Path.Combine(Folder(order), "order.xml")
-        order.WriteXml(fileName, XmlWriteMode.WriteSchema)
+        Using writer As XmlWriter = XmlWriter.Create(fileName, New XmlWriterSettings With {.NewLineHandling = NewLineHandling.Entitize})
+            order.WriteXml(writer, XmlWriteMode.WriteSchema)
+        End Using
         Return fileName
     End Function
 
@@ -137,8 +139,8 @@ Public Module Helpers
         settings("UseEdge") = False
         settings("SendToRenvetec") = False
         settings("UseTest") = False
-        settings("RenvetecProductionAddress") = StandIn.Address(StandIn.ProductionPort)
-        settings("RenvetecTestAddress") = StandIn.Address(StandIn.TestPort)
+        settings("RenvetecProductionAddress") = StandIn.Address(StandIn.Port)
+        settings("RenvetecTestAddress") = StandIn.Address(StandIn.Port)
     End Sub
 
     ''' <summary>Calls a private member of the dialog, for the handlers that only the user's keys reach.</summary>
@@ -154,8 +156,9 @@ End Module
 Public Class StandIn
     Implements IDisposable
 
-    Public Const ProductionPort As Integer = 8444
-    Public Const TestPort As Integer = 8445
+    Public Const Port As Integer = 8444
+    Public Const EmptyPort As Integer = 8445
+    Public Const ClosedPort As Integer = 8446
 
     Public ReadOnly OrdersFolder As String = Path.Combine(Path.GetTempPath(), "PrilaRoTests", "Renvetec" & Guid.NewGuid().ToString("N"))
     Private ReadOnly processes As New List(Of Process)

@@ -173,7 +173,7 @@ Public Class JobTests
     <Fact>
     Public Sub Job7_SendingToRenvetecShowsWhatComesBack()
         Using service As New StandIn()
-            service.Start(StandIn.ProductionPort)
+            service.Start(StandIn.Port)
             Dim order As DataSet = SampleOrder()
             PrilaRo.My.MySettings.Default("SendToRenvetec") = True
             Using dialog As PrilaRoDialog = Open(order)
