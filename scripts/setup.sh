@@ -12,5 +12,5 @@ if [ ${#missing[@]} -gt 0 ]; then
   $sudo apt-get update -qq
   $sudo env DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${missing[@]}" >/dev/null
 fi
-dotnet build tests/PrilaRo.Tests.vbproj -nologo -v q
-dotnet build stubs/RenvetecService/RenvetecService.vbproj -nologo -v q
+dotnet build tests/PrilaRo.Tests.vbproj -nologo -v q -clp:ErrorsOnly
+dotnet build stubs/RenvetecService/RenvetecService.vbproj -nologo -v q -clp:ErrorsOnly
