@@ -116,7 +116,7 @@ Public Module Helpers
         Return node.SelectNodes(xpath).Cast(Of XmlNode).Select(Function(n) n.InnerText).ToArray()
     End Function
 
-    ''' <summary>Adds a position value to the first row of tableName whose key column has keyValue.</summary>
+    ''' <summary>Adds a position row with this value to tableName, linked through keyColumn to the row keyValue.</summary>
     Public Sub AddPosition(order As DataSet, tableName As String, keyColumn As String, keyValue As Integer, ediPositionId As Integer, value As String)
         Dim table As DataTable = order.Tables(tableName)
         Dim row As DataRow = table.NewRow()
@@ -143,7 +143,7 @@ Public Module Helpers
         settings("RenvetecTestAddress") = StandIn.Address(StandIn.Port)
     End Sub
 
-    ''' <summary>Calls a private member of the dialog, for the handlers that only the user's keys reach.</summary>
+    ''' <summary>Calls a non-public member of a control, for the handlers that only the user's keys reach.</summary>
     Public Function CallPrivate(target As Object, name As String, ParamArray args As Object()) As Object
         Dim method As MethodInfo = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing,
                                                               args.Select(Function(a) a.GetType()).ToArray(), Nothing)

@@ -63,9 +63,9 @@ Public Class JobTests
     Public Sub Job4_SendSavesTheOrderWithItsHeaderAndLinesInLineOrder()
         Dim order As DataSet = SampleOrder()
         Dim details As DataTable = order.Tables("PurchaseOrderDetail")
-        Dim last As DataRow = details.Rows(0)
-        details.ImportRow(last)
-        last.Delete()
+        Dim first As DataRow = details.Rows(0)
+        details.ImportRow(first)
+        first.Delete()
         order.AcceptChanges()
         Dim document As XmlDocument
         Using dialog As PrilaRoDialog = Open(order)
