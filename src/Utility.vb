@@ -1523,8 +1523,8 @@ Public Module Utility
             If Math.Truncate(value) <> value Then 'We only convert to a fraction if there are decimals
                 ' The digits after the point become the fraction. For example, 2.75 gives "75", so
                 ' the denominator is 100 and the numerator is 75.
-                Dim denominator As Integer = CType(Math.Pow(10.0, CType(value.ToString.Split(CChar(".")).GetValue(1), String).Length), Integer)
-                Dim numerator As Integer = CType(CType(value.ToString.Split(CChar(".")).GetValue(1), String), Integer)
+                Dim denominator As Integer = CType(Math.Pow(10.0, CType(value.ToString(CultureInfo.InvariantCulture).Split(CChar(".")).GetValue(1), String).Length), Integer)
+                Dim numerator As Integer = CType(CType(value.ToString(CultureInfo.InvariantCulture).Split(CChar(".")).GetValue(1), String), Integer)
                 'Find the Greatest common divisor
                 Dim gcd As Integer = numerator
                 Dim y As Integer = denominator
@@ -1635,7 +1635,7 @@ Public Module Utility
                     Dim inputBlockSize As Integer = toBase64Trans.InputBlockSize
 
                     Do While bytearrayinput.Length - inputposition > inputBlockSize
-                        toBase64Trans.TransformBlock(bytearrayinput, inputposition, bytearrayinput.Length() - inputposition, bytearrayoutput, 0)
+                        toBase64Trans.TransformBlock(bytearrayinput, inputposition, inputBlockSize, bytearrayoutput, 0)
                         inputposition += inputBlockSize
                         fsTarget.Write(bytearrayoutput, 0, toBase64Trans.OutputBlockSize)
                     Loop
@@ -1661,7 +1661,7 @@ Public Module Utility
     Public Function TrimEnd(ByVal value As String, ByVal length As Integer) As String
         If IsSomething(value) AndAlso
            value.Length > length Then
-            value = value.Substring(0, length)
+            value = value.Substring(0, value.Length - length)
         End If
         Return value
     End Function
@@ -1674,7 +1674,7 @@ Public Module Utility
     Public Function TrimStart(ByVal value As String, ByVal length As Integer) As String
         If IsSomething(value) AndAlso
            value.Length > length Then
-            value = value.Substring(value.Length - length, length)
+            value = value.Substring(length)
         End If
         Return value
     End Function

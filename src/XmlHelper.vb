@@ -244,9 +244,9 @@ Public Class XmlHelper
             ' If neither value passes IsSomething, the element is still appended but left
             ' without text.
             If IsSomething(value) OrElse IsSomething(defaultValue) Then
-                ' value wins whenever it passes IsNotNothing, even when only defaultValue
-                ' passed IsSomething. IIf evaluates both arguments and returns Object.
-                xmlElement.InnerText = IIf(IsNotNothing(value), value, defaultValue)
+                ' value wins whenever it passes IsSomething, so an empty value gives
+                ' defaultValue. IIf evaluates both arguments and returns Object.
+                xmlElement.InnerText = IIf(IsSomething(value), value, defaultValue)
             End If
 
             If IsNotNothing(parentElement) Then

@@ -49,6 +49,24 @@ Public Class UtilityTests
     End Sub
 
     <Fact>
+    Public Sub FractionsReadTheDigitsAfterThePointInACommaCulture()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal("2 3/4", Utility.GetFraction(2.75))
+            Assert.Equal("1'-6 1/2""", Utility.MillimetersToInches(469.9, False, True, True))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TrimEndAndTrimStartRemoveTheGivenNumberOfCharacters()
+        Assert.Equal("abcd", Utility.TrimEnd("abcdef", 2))
+        Assert.Equal("cdef", Utility.TrimStart("abcdef", 2))
+    End Sub
+
+    <Fact>
     Public Sub Base64FileHoldsTheWholeSourceFile()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "PrilaRoTests", Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
@@ -68,8 +86,8 @@ Public Class UtilityTests
         Assert.Equal("", XmlHelper.AddTextElement(document, parent, "Empty", "", Nothing).InnerText)
         Assert.Equal("d", XmlHelper.AddTextElement(document, parent, "Default", Nothing, "d").InnerText)
         Assert.Equal("v", XmlHelper.AddTextElement(document, parent, "Value", "v", "d").InnerText)
-        Assert.Equal("", XmlHelper.AddTextElement(document, parent, "EmptyOverDefault", "", "d").InnerText)
-        Assert.Equal({"Empty", "Default", "Value", "EmptyOverDefault"}, parent.ChildNodes.Cast(Of XmlNode).Select(Function(n) n.Name))
+        Assert.Equal("d", XmlHelper.AddTextElement(document, parent, "DefaultOverEmpty", "", "d").InnerText)
+        Assert.Equal({"Empty", "Default", "Value", "DefaultOverEmpty"}, parent.ChildNodes.Cast(Of XmlNode).Select(Function(n) n.Name))
     End Sub
 
     <Fact>
