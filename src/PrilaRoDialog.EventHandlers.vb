@@ -2,9 +2,6 @@ Imports System.IO
 Imports System.Xml
 Imports System.Threading.Thread
 
-Imports Garlato
-Imports DocumentUtility
-
 Partial Public Class PrilaRoDialog
    Inherits System.Windows.Forms.Form
 

@@ -1,14 +1,10 @@
 Imports System.Xml
-Imports InSync
 Imports System.Windows.Forms
 Imports System.Drawing.Printing
 Imports System.ComponentModel
-Imports EDI.OutboundOrder
 Imports Microsoft.Win32
 Imports System.Data.SqlClient
-Imports EDI.DAL.EDIDataSet
 Imports System.Collections.Generic
-Imports InSync.XeLib
 
 Partial Public Class PrilaRoDialog
     Inherits System.Windows.Forms.Form

@@ -1,10 +1,7 @@
 Imports System.Xml
-
-Imports Utilities
 Imports System.IO
 Imports System.Net
 Imports System.ServiceModel
-Imports PrilaRo.Enumerations
 Imports PrilaRo.ObjectExtensions
 
 Partial Public Class PrilaRoDialog
