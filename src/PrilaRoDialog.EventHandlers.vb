@@ -5,10 +5,6 @@ Imports System.Threading.Thread
 Partial Public Class PrilaRoDialog
    Inherits System.Windows.Forms.Form
 
-#Region "   Member Variables"
-
-#End Region
-
 #Region "   Event Handlers"
 
    Private Sub formShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -292,7 +288,7 @@ Partial Public Class PrilaRoDialog
 
 #End Region
 
-#Region "   Member Variable Property Overrides"
+#Region "   Table and Column Name Properties"
 
    ''' <summary>
    ''' Looked up once, then cached. It stays Nothing while the order file lacks the table, and it is

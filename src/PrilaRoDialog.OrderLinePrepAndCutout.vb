@@ -264,8 +264,6 @@ Partial Public Class PrilaRoDialog
 
 #Region "Get Value Methods"
 
-#Region "Get Value Methods"
-
     ''' <summary>
     ''' The mapping row's default is passed on only when the helper finds a value in that column;
     ''' otherwise the lookup runs with a Nothing default.
@@ -314,8 +312,6 @@ Partial Public Class PrilaRoDialog
         Return Me.getValue(ediPositionId, ediProductId, SpecialProcessing.None, Converter.None, defaultValue, productType)
 
     End Function
-
-#End Region
 
 #End Region
 

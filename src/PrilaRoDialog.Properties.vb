@@ -1,9 +1,5 @@
 Partial Public Class PrilaRoDialog : Inherits System.Windows.Forms.Form
 
-#Region " Controls "
-
-#End Region
-
 #Region " Constructors "
 
   Public Sub New()
