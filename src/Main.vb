@@ -4,7 +4,7 @@ Module Main
 
     <STAThread()>
     Public Sub Main(args() As String)
-        ' Registered before any form opens so failures show as a message box instead of the
+        ' Registered before any mainDialog opens so failures show as a message box instead of the
         ' default crash report.
         AddHandler AppDomain.CurrentDomain.UnhandledException, New UnhandledExceptionEventHandler(AddressOf unhandledException)
         AddHandler Application.ThreadException, New Threading.ThreadExceptionEventHandler(AddressOf threadException)
@@ -23,10 +23,10 @@ Module Main
         End If
 
         ' A cancelled dialog leaves filename as Nothing, and the program exits without showing the
-        ' form.
+        ' mainDialog.
         If IsSomething(filename) AndAlso IO.File.Exists(filename) Then
-            Using frame As New PrilaRoDialog(filename)
-                frame.ShowDialog()
+            Using mainDialog As New PrilaRoDialog(filename)
+                mainDialog.ShowDialog()
             End Using
         End If
         End

@@ -211,11 +211,11 @@ Partial Public Class PrilaRoDialog
 			Select Case converter
 				Case Converter.MMToInches
 					' The Decimal starts at 0, and it is only used if the parse succeeds.
-					Dim dblMMValue As Decimal = Nothing
+					Dim mmValue As Decimal = Nothing
 					' Values that do not parse as decimals are returned unchanged rather than
 					' causing an error.
-					If Utility.IsDecimal(value, dblMMValue) Then
-						value = Utility.MillimetersToInches(dblMMValue)
+					If Utility.IsDecimal(value, mmValue) Then
+						value = Utility.MillimetersToInches(mmValue)
 					End If
 			End Select
 		End If

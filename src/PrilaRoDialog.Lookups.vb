@@ -93,10 +93,10 @@ Partial Public Class PrilaRoDialog
     If IsSomething(value) AndAlso IsNotNothing(converter) Then
       Select Case converter
         Case Converter.MMToInches
-          Dim d As Decimal = Nothing
+          Dim mmValue As Decimal = Nothing
           ' Values that do not parse as a decimal are returned unchanged rather than converted.
-          If IsDecimal(value, d) Then
-            value = MillimetersToInches(d)
+          If IsDecimal(value, mmValue) Then
+            value = MillimetersToInches(mmValue)
           End If
 
       End Select
@@ -196,13 +196,13 @@ Partial Public Class PrilaRoDialog
       ' The stored address is split on CRLF. The first line becomes Address1, and all remaining
       ' lines are joined with spaces into Address2, so three lines "a", "b", "c" give Address2 =
       ' "b c".
-      Dim l = Utility.Split(value, Utility.vbCrLf)
+      Dim lines = Utility.Split(value, Utility.vbCrLf)
 
-      If l.Length > 0 Then
-        result.Address1 = l(0)
+      If lines.Length > 0 Then
+        result.Address1 = lines(0)
       End If
-      If l.Length > 1 Then
-        result.Address2 = String.Join(" ", l, 1, l.Length - 1)
+      If lines.Length > 1 Then
+        result.Address2 = String.Join(" ", lines, 1, lines.Length - 1)
       End If
     End If
 

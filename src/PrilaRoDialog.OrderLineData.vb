@@ -89,13 +89,13 @@ Partial Public Class PrilaRoDialog
                              .Take(1)
               ' IsPair comes from the opening, while Active comes from the detail opening row, so
               ' each leaf of a pair can differ.
-              Dim isPairActivees = openingList.Select(Function(e) New With {
+              Dim isPairActives = openingList.Select(Function(e) New With {
                                                         .IsPair = e.openingRow.Field(Of Boolean)("IsPair"),
                                                         .IsActive = e.purchaseOrderDetailOpeningRow.Field(Of Boolean)("Active")
                                                       })
-              If (IsSomething(isPairActivees)) Then
-                isPair = isPairActivees(0).IsPair
-                active = isPairActivees(0).IsActive
+              If (IsSomething(isPairActives)) Then
+                isPair = isPairActives(0).IsPair
+                active = isPairActives(0).IsActive
               End If
             End If
             ' "TRUE" is written only for an active leaf of a pair. Single openings, openings not
@@ -625,7 +625,7 @@ Partial Public Class PrilaRoDialog
               ' values, then component prep lines.
               Dim descriptionList2 = dList1.Union(dList2)
               Dim ediProductFrameComponentPrepList = ediProductFrameComponentPrep.AsEnumerable()
-              Dim ediProductFrameList_ediProductFrameComponentList_ediProductFrameCOmponentPrepList = (From e In ediProductFrameList_ediProductFrameComponentList
+              Dim ediProductFrameList_ediProductFrameComponentList_ediProductFrameComponentPrepList = (From e In ediProductFrameList_ediProductFrameComponentList
                                                                                                        Join ediProductFrameComponentPrepRow In ediProductFrameComponentPrepList
                                                                                                        On e.ediProductFrameComponentRow.Field(Of Integer)("EdiProductFrameComponentId") _
                                                                                              Equals ediProductFrameComponentPrepRow.Field(Of Integer)("EdiProductFrameComponentId")
@@ -634,7 +634,7 @@ Partial Public Class PrilaRoDialog
                                                                                                           .ediProductFrameComponentPrepRow = ediProductFrameComponentPrepRow
                                                                                                         })
               Dim ediProductFrameComponentPrepEdiPositionList = ediProductFrameComponentPrepEdiPosition.AsEnumerable()
-              Dim ediProductFrameList_ediProductFrameComponentList_ediProductFrameCOmponentPrepList_ediProductFrameComponentPrepEdiPositionList = (From e In ediProductFrameList_ediProductFrameComponentList_ediProductFrameCOmponentPrepList
+              Dim ediProductFrameList_ediProductFrameComponentList_ediProductFrameComponentPrepList_ediProductFrameComponentPrepEdiPositionList = (From e In ediProductFrameList_ediProductFrameComponentList_ediProductFrameComponentPrepList
                                                                                                                                                     Join ediProductFrameComponentPrepEdiPositionRow In ediProductFrameComponentPrepEdiPositionList
                                                                                                                                                     On e.ediProductFrameComponentPrepRow.Field(Of Integer)("EdiProductFrameComponentPrepId") _
                                                                                                                             Equals ediProductFrameComponentPrepEdiPositionRow.Field(Of Integer)("EdiProductFrameComponentPrepId")
@@ -644,7 +644,7 @@ Partial Public Class PrilaRoDialog
                                                                                                                                                     }) _
                                                                                                                                                .Where(Function(e) ediProductId = e.e.e.ediProductFrameRow.Field(Of Integer)("EdiProductId") _
                                                                                                                                                       AndAlso Not (e.ediProductFrameComponentPrepEdiPositionRow.Field(Of String)("Value") Is Nothing))
-              Dim dList3 = ediProductFrameList_ediProductFrameComponentList_ediProductFrameCOmponentPrepList_ediProductFrameComponentPrepEdiPositionList _
+              Dim dList3 = ediProductFrameList_ediProductFrameComponentList_ediProductFrameComponentPrepList_ediProductFrameComponentPrepEdiPositionList _
                             .Select(Function(e) (e.e.ediProductFrameComponentPrepRow.Field(Of String)("Description") & ": " & e.ediProductFrameComponentPrepEdiPositionRow.Field(Of String)("Value"))) _
                             .Distinct()
               ' After the union, a text that appears in more than one source is written once.
@@ -745,8 +745,8 @@ Partial Public Class PrilaRoDialog
         ' Child mapping rows are handled in sort-column order, so the XML element order follows
         ' that column. The same product, sales row and product type are passed down to every
         ' level.
-        For Each row1 In From o In mappingRow.GetChildRows(mappingRow.Table.ChildRelations(0)) Order By o.Field(Of Integer)(SortColName)
-          processOrderLineData(xmlDoc, newElement, row1, ediProductId, row, productType)
+        For Each childMappingRow In From o In mappingRow.GetChildRows(mappingRow.Table.ChildRelations(0)) Order By o.Field(Of Integer)(SortColName)
+          processOrderLineData(xmlDoc, newElement, childMappingRow, ediProductId, row, productType)
         Next
 
         'If the node has no children, remove it

@@ -153,7 +153,7 @@ Partial Public Class PrilaRoDialog
         ' Rows marked Cutout, or with no special processing, go to the container and leaf branches
         ' below.
         If Utility.IsNotNothing(mappingRow, Me.SpecialProcessingIdColName) AndAlso CType(mappingRow(Me.SpecialProcessingIdColName), SpecialProcessing) <> SpecialProcessing.Cutout Then
-            Dim sdiCutoutValue As Integer = 0
+            Dim cutoutEdiPositionId As Integer = 0
             Dim targetConverter As Converter = Converter.None
 
             Select Case CType(mappingRow(Me.SpecialProcessingIdColName), SpecialProcessing)
@@ -162,43 +162,43 @@ Partial Public Class PrilaRoDialog
                     ' 4 leaves the id at 0 and writes nothing.
                     Select Case cutout
                         Case 1
-                            sdiCutoutValue = 2342
+                            cutoutEdiPositionId = 2342
                         Case 2
-                            sdiCutoutValue = 2343
+                            cutoutEdiPositionId = 2343
                         Case 3
-                            sdiCutoutValue = 2345
+                            cutoutEdiPositionId = 2345
                         Case 4
-                            sdiCutoutValue = 2346
+                            cutoutEdiPositionId = 2346
                     End Select
                 Case SpecialProcessing.Height
                     ' Height ids follow the cutout number, so cutout 2 reads 2222. Width, lite
                     ' style, window kit, louver and surround below use the same offset scheme from
                     ' their own base.
-                    sdiCutoutValue = 2220 + cutout
+                    cutoutEdiPositionId = 2220 + cutout
                     targetConverter = Converter.MMToInches
 
                 Case SpecialProcessing.Width
-                    sdiCutoutValue = 2228 + cutout
+                    cutoutEdiPositionId = 2228 + cutout
                     targetConverter = Converter.MMToInches
 
                 Case SpecialProcessing.CutoutLiteStyle
-                    sdiCutoutValue = 2296 + cutout
+                    cutoutEdiPositionId = 2296 + cutout
                 Case SpecialProcessing.CutoutWindowKitType
-                    sdiCutoutValue = 2300 + cutout
+                    cutoutEdiPositionId = 2300 + cutout
                 Case SpecialProcessing.CutoutLouverType
-                    sdiCutoutValue = 2361 + cutout
+                    cutoutEdiPositionId = 2361 + cutout
                 Case SpecialProcessing.CutoutSurround
-                    sdiCutoutValue = 2288 + cutout
+                    cutoutEdiPositionId = 2288 + cutout
                 Case SpecialProcessing.CutoutWindowPocketSize
                     Select Case cutout
                         Case 1
-                            sdiCutoutValue = 2347
+                            cutoutEdiPositionId = 2347
                         Case 2
-                            sdiCutoutValue = 2348
+                            cutoutEdiPositionId = 2348
                         Case 3
-                            sdiCutoutValue = 2352
+                            cutoutEdiPositionId = 2352
                         Case 4
-                            sdiCutoutValue = 2353
+                            cutoutEdiPositionId = 2353
                     End Select
                 Case SpecialProcessing.SpecialLocation
                     Dim ediPrepEdiPositionIdList As List(Of Integer) = Nothing
@@ -233,10 +233,10 @@ Partial Public Class PrilaRoDialog
             ' Zero means no id was chosen: an unlisted cutout number, or a special processing
             ' value this method does not handle. In that case no element is written and the row
             ' ends here.
-            If sdiCutoutValue > 0 Then
+            If cutoutEdiPositionId > 0 Then
                 ' No default value is given for cutout lookups; only height and width are
                 ' converted from millimetres to inches.
-                XmlHelper.AddTextElement(xmlDoc, element, mappingRow(Me.TagNameColName).ToString(), Me.getValuePrep(sdiCutoutValue, ediProductDoorPrepId, targetConverter, Nothing, ProductType.Door))
+                XmlHelper.AddTextElement(xmlDoc, element, mappingRow(Me.TagNameColName).ToString(), Me.getValuePrep(cutoutEdiPositionId, ediProductDoorPrepId, targetConverter, Nothing, ProductType.Door))
                 Exit Sub
             End If
         ElseIf mappingRow.Table.ChildRelations.Count > 0 AndAlso Utility.IsSomething(mappingRow.GetChildRows(mappingRow.Table.ChildRelations(0))) Then

@@ -93,9 +93,9 @@ Partial Public Class PrilaRoDialog
 						' shipToAddress. Lines from the third one onward are joined with spaces.
 						' For example, "A", "B", "C", "D" gives Address1 "A", Address2 "B" and
 						' Address3 "C D".
-						Dim HoldAddress As String = Utility.GetValue(address, "Address", 1, "AddressId = " & addressId, Nothing, Nothing)
-						If IsSomething(HoldAddress) Then
-							Dim splitAddress() As String = Split(HoldAddress, vbCrLf)
+						Dim shipToAddressText As String = Utility.GetValue(address, "Address", 1, "AddressId = " & addressId, Nothing, Nothing)
+						If IsSomething(shipToAddressText) Then
+							Dim splitAddress() As String = Split(shipToAddressText, vbCrLf)
 							If splitAddress.Length > 0 Then XmlHelper.AddTextElement(xmlDoc, shippingInfoElement, "ShippingAddress1", splitAddress(0))
 							If splitAddress.Length > 1 Then XmlHelper.AddTextElement(xmlDoc, shippingInfoElement, "ShippingAddress2", splitAddress(1))
 							If splitAddress.Length > 2 Then XmlHelper.AddTextElement(xmlDoc, shippingInfoElement, "ShippingAddress3", String.Join(" ", splitAddress, 2, splitAddress.Length - 2))
@@ -107,16 +107,16 @@ Partial Public Class PrilaRoDialog
 					End If
 					If isDirectShipment Then XmlHelper.AddTextElement(xmlDoc, shippingInfoElement, "ShipToJobsite", "Y")
 
-					Dim contactInfoElement1 As XmlElement = XmlHelper.AddElement(xmlDoc, shippingInfoElement, "SHContactInfo")
+					Dim shContactInfoElement As XmlElement = XmlHelper.AddElement(xmlDoc, shippingInfoElement, "SHContactInfo")
 					Dim contactName As String = Utility.GetValue(purchaseOrder, "ContactName", 1,
 																		Utility.GetValue(purchaseOrder, "OrderedByName", 1))
-					XmlHelper.AddTextElement(xmlDoc, contactInfoElement1, "SHContactName", contactName)
+					XmlHelper.AddTextElement(xmlDoc, shContactInfoElement, "SHContactName", contactName)
 					Dim contactAddressId As String = Utility.GetValue(purchaseOrder, "ContactAddressId", 1,
 																			 Utility.GetValue(purchaseOrder, "OrderedByContactAddressId", 1))
 					If IsSomething(contactAddressId) Then
 						Dim contactAddress As Address = getAddress(contactAddressId)
-						XmlHelper.AddTextElement(xmlDoc, contactInfoElement1, "SHContactPhoneNumber", contactAddress.Phone)
-						XmlHelper.AddTextElement(xmlDoc, contactInfoElement1, "SHContactEmail", contactAddress.Email)
+						XmlHelper.AddTextElement(xmlDoc, shContactInfoElement, "SHContactPhoneNumber", contactAddress.Phone)
+						XmlHelper.AddTextElement(xmlDoc, shContactInfoElement, "SHContactEmail", contactAddress.Email)
 					End If
 
 					If IsNotNothing(ShipViaComboBox.SelectedValue) Then
@@ -174,16 +174,16 @@ Partial Public Class PrilaRoDialog
 					' must stay after every transfer add above.
 					If Not transferShipmentElement.HasChildNodes Then shippingInfoElement.RemoveChild(transferShipmentElement)
 
-					Dim contactInfoElement2 As XmlElement = XmlHelper.AddElement(xmlDoc, headerInformationElement, "ContactInfo")
+					Dim contactInfoElement As XmlElement = XmlHelper.AddElement(xmlDoc, headerInformationElement, "ContactInfo")
 
 					' ContactInfo stays in the document even when no contact address is found. In
 					' that case it has no children.
 					If IsSomething(contactAddressId) Then
 						Dim contactAddress As Address = getAddress(contactAddressId)
-						XmlHelper.AddTextElement(xmlDoc, contactInfoElement2, "ContactName", contactName)
-						XmlHelper.AddTextElement(xmlDoc, contactInfoElement2, "ContactPhone", contactAddress.Phone)
-						XmlHelper.AddTextElement(xmlDoc, contactInfoElement2, "ContactEmail", contactAddress.Email)
-						XmlHelper.AddTextElement(xmlDoc, contactInfoElement2, "ContactFax", contactAddress.Fax)
+						XmlHelper.AddTextElement(xmlDoc, contactInfoElement, "ContactName", contactName)
+						XmlHelper.AddTextElement(xmlDoc, contactInfoElement, "ContactPhone", contactAddress.Phone)
+						XmlHelper.AddTextElement(xmlDoc, contactInfoElement, "ContactEmail", contactAddress.Email)
+						XmlHelper.AddTextElement(xmlDoc, contactInfoElement, "ContactFax", contactAddress.Fax)
 					End If
 
 					Dim pdfFilename As String = Utility.GetValue(configuration, "Value", 1, "Key = 'PDFFilename'", Nothing, Nothing)
@@ -242,9 +242,9 @@ Partial Public Class PrilaRoDialog
 					XmlHelper.AddTextElement(xmlDoc, headerInformationElement, "SenderName", Utility.GetValue(purchaseOrder, "OrderedByName", 1,
 																																	 Utility.GetValue(configuration, "Value", 1, "Key = 'CreatedByName'", Nothing, Nothing)))
 
-					Dim addressId2 As String = Utility.GetValue(purchaseOrder, "OrderedByContactAddressId", 1)
-					If IsSomething(addressId2) Then
-						Dim orderedByAddress As Address = getAddress(addressId2)
+					Dim orderedByAddressId As String = Utility.GetValue(purchaseOrder, "OrderedByContactAddressId", 1)
+					If IsSomething(orderedByAddressId) Then
+						Dim orderedByAddress As Address = getAddress(orderedByAddressId)
 						XmlHelper.AddTextElement(xmlDoc, headerInformationElement, "SenderEmail", orderedByAddress.Email)
 						XmlHelper.AddTextElement(xmlDoc, headerInformationElement, "SenderPhone", orderedByAddress.Phone)
 					Else
@@ -322,11 +322,11 @@ Partial Public Class PrilaRoDialog
 								   Select OpeningNumber, Sort, Quantity).OrderBy(Function(o) o.Sort).ThenBy(Function(o) o.OpeningNumber)
 
 							If IsSomething(query) Then
-								For Each clause In query
+								For Each mark In query
 									Dim markNumberElement As XmlElement = XmlHelper.AddElement(xmlDoc, orderLineElement, "MarkNumber")
 
-									XmlHelper.AddTextElement(xmlDoc, markNumberElement, "MarkID", clause.OpeningNumber)
-									XmlHelper.AddTextElement(xmlDoc, markNumberElement, "Qty", clause.Quantity.ToString())
+									XmlHelper.AddTextElement(xmlDoc, markNumberElement, "MarkID", mark.OpeningNumber)
+									XmlHelper.AddTextElement(xmlDoc, markNumberElement, "Qty", mark.Quantity.ToString())
 								Next
 							End If
 						End If
@@ -363,15 +363,15 @@ Partial Public Class PrilaRoDialog
 						' MaxReceivedMessageSize, so both are set from the same constant.
 						Const MAX_SIZE As Integer = 2147483547
 
-						Dim ServerName As BasicHttpBinding = New BasicHttpBinding()
-						ServerName.OpenTimeout = TimeSpan.FromMinutes(30)
-						ServerName.SendTimeout = TimeSpan.FromMinutes(30)
-						ServerName.ReceiveTimeout = TimeSpan.FromMinutes(30)
-						ServerName.CloseTimeout = TimeSpan.FromMinutes(30)
-						ServerName.MaxBufferPoolSize = MAX_SIZE
-						ServerName.MaxBufferSize = MAX_SIZE
-						ServerName.MaxReceivedMessageSize = MAX_SIZE
-						ServerName.Security.Mode = BasicHttpSecurityMode.Transport
+						Dim binding As BasicHttpBinding = New BasicHttpBinding()
+						binding.OpenTimeout = TimeSpan.FromMinutes(30)
+						binding.SendTimeout = TimeSpan.FromMinutes(30)
+						binding.ReceiveTimeout = TimeSpan.FromMinutes(30)
+						binding.CloseTimeout = TimeSpan.FromMinutes(30)
+						binding.MaxBufferPoolSize = MAX_SIZE
+						binding.MaxBufferSize = MAX_SIZE
+						binding.MaxReceivedMessageSize = MAX_SIZE
+						binding.Security.Mode = BasicHttpSecurityMode.Transport
 						' This sets TLS 1.2 for the whole process, not just this call, so every
 						' later ServicePointManager connection in the application is affected. It
 						' must be set before the client is opened.
@@ -379,53 +379,53 @@ Partial Public Class PrilaRoDialog
 
 
 						If My.Settings.UseTest Then
-							Using renvetecService As New RenvetecTestServiceReference.RaldevexDOTServiceClient(ServerName, New EndpointAddress(My.Settings.RenvetecTestAddress))
+							Using renvetecService As New RenvetecTestServiceReference.RaldevexDOTServiceClient(binding, New EndpointAddress(My.Settings.RenvetecTestAddress))
 								' The in-memory document is sent as a string, not the saved file.
 								returnedXml = renvetecService.ProcessXML(xmlDoc.OuterXml)
 							End Using
 						Else
-							Using renvetecService As New RenvetecProductionServiceReference.RaldevexDOTServiceClient(ServerName, New EndpointAddress(My.Settings.RenvetecProductionAddress))
+							Using renvetecService As New RenvetecProductionServiceReference.RaldevexDOTServiceClient(binding, New EndpointAddress(My.Settings.RenvetecProductionAddress))
 								returnedXml = renvetecService.ProcessXML(xmlDoc.OuterXml)
 							End Using
 						End If
 
 						fFileLogger.AppendLine("Processing returned data")
 						If IsSomething(returnedXml) Then
-							Dim oXmlDoc As XmlDocument = New XmlDocument()
+							Dim responseXmlDoc As XmlDocument = New XmlDocument()
 							' LoadXml throws when the service returns text that is not XML. The
 							' response is saved beside the request as PO_Response.xml before any
 							' status is read.
-							oXmlDoc.LoadXml(returnedXml)
-							oXmlDoc.Save(Path.Combine(Path.GetDirectoryName(xmlFilename), Path.GetFileNameWithoutExtension(xmlFilename) & "_Response.xml"))
-							Dim XDS As DataSet = New DataSet()
-							XDS.ReadXml(New XmlNodeReader(oXmlDoc))
+							responseXmlDoc.LoadXml(returnedXml)
+							responseXmlDoc.Save(Path.Combine(Path.GetDirectoryName(xmlFilename), Path.GetFileNameWithoutExtension(xmlFilename) & "_Response.xml"))
+							Dim responseData As DataSet = New DataSet()
+							responseData.ReadXml(New XmlNodeReader(responseXmlDoc))
 
 							fFileLogger.AppendLine("Checking response")
 							' Only the first ReturnXML row is read. Order number and Edge project
 							' are shown only when a Status column is present.
-							If XDS.Tables.Contains("ReturnXML") AndAlso CurrentRowCount(XDS.Tables("ReturnXML")) > 0 Then
-								If XDS.Tables("ReturnXML").Columns.Contains("Status") Then
+							If responseData.Tables.Contains("ReturnXML") AndAlso CurrentRowCount(responseData.Tables("ReturnXML")) > 0 Then
+								If responseData.Tables("ReturnXML").Columns.Contains("Status") Then
 									StatusListBox.Items.Add("")
-									StatusListBox.Items.Add("Status = " & XDS.Tables("ReturnXML")(0).Item("Status").ToString())
-									fFileLogger.AppendLine("Status = " & XDS.Tables("ReturnXML")(0).Item("Status").ToString())
+									StatusListBox.Items.Add("Status = " & responseData.Tables("ReturnXML")(0).Item("Status").ToString())
+									fFileLogger.AppendLine("Status = " & responseData.Tables("ReturnXML")(0).Item("Status").ToString())
 
-									If XDS.Tables("ReturnXML").Columns.Contains("OrderNumber") Then
+									If responseData.Tables("ReturnXML").Columns.Contains("OrderNumber") Then
 										StatusListBox.Items.Add("")
-										StatusListBox.Items.Add("Order Number = " & XDS.Tables("ReturnXML")(0).Item("OrderNumber").ToString())
-										fFileLogger.AppendLine("Order Number = " & XDS.Tables("ReturnXML")(0).Item("OrderNumber").ToString())
+										StatusListBox.Items.Add("Order Number = " & responseData.Tables("ReturnXML")(0).Item("OrderNumber").ToString())
+										fFileLogger.AppendLine("Order Number = " & responseData.Tables("ReturnXML")(0).Item("OrderNumber").ToString())
 									End If
 
-									If UseEdgeCheckBox.Checked AndAlso XDS.Tables("ReturnXML").Columns.Contains("EdgeProject") AndAlso IsSomething(XDS.Tables("ReturnXML")(0).Item("EdgeProject").ToString()) Then
+									If UseEdgeCheckBox.Checked AndAlso responseData.Tables("ReturnXML").Columns.Contains("EdgeProject") AndAlso IsSomething(responseData.Tables("ReturnXML")(0).Item("EdgeProject").ToString()) Then
 										StatusListBox.Items.Add("")
-										StatusListBox.Items.Add("Edge Project = " & XDS.Tables("ReturnXML")(0).Item("EdgeProject").ToString())
-										fFileLogger.AppendLine("Edge Project = " & XDS.Tables("ReturnXML")(0).Item("EdgeProject").ToString())
+										StatusListBox.Items.Add("Edge Project = " & responseData.Tables("ReturnXML")(0).Item("EdgeProject").ToString())
+										fFileLogger.AppendLine("Edge Project = " & responseData.Tables("ReturnXML")(0).Item("EdgeProject").ToString())
 
 										Dim edgeProjectUri As Uri = Nothing
 										' The Edge project value is launched only when it is an
 										' absolute http or https URI. Process.Start opens it
 										' through the shell. Disposing the Process object does not
 										' close what was opened.
-										If Uri.TryCreate(XDS.Tables("ReturnXML")(0).Item("EdgeProject").ToString(), UriKind.Absolute, edgeProjectUri) AndAlso
+										If Uri.TryCreate(responseData.Tables("ReturnXML")(0).Item("EdgeProject").ToString(), UriKind.Absolute, edgeProjectUri) AndAlso
 										   (edgeProjectUri.Scheme = Uri.UriSchemeHttps OrElse edgeProjectUri.Scheme = Uri.UriSchemeHttp) Then
 											Using oProcess As New Process()
 												oProcess.StartInfo.FileName = edgeProjectUri.AbsoluteUri
