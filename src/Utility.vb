@@ -210,9 +210,9 @@ Public Module Utility
                 ' The default Date (Date.MinValue) counts as empty, the same as zero for numbers.
                 IsSomething = Not Object.Equals(value, Date.MinValue)
             ElseIf TypeOf value Is ICollection(Of T) Then 'If it's a collection with a Count > 0 then it has something
-                IsSomething = CType(CType(value, ICollection(Of T)).Count > 0, Boolean)
+                IsSomething = CType(value, ICollection(Of T)).Count > 0
             ElseIf TypeOf value Is ICollection Then 'If it's a collection with a Count > 0 then it has something
-                IsSomething = CType(CType(value, ICollection).Count > 0, Boolean)
+                IsSomething = CType(value, ICollection).Count > 0
             ElseIf TypeOf value Is IEnumerable(Of T) Then 'If it's Enumerable items then the first item must Move Next
                 ' Any and MoveNext start an enumeration, so a lazy query runs up to its first
                 ' element just to answer this test.
@@ -597,7 +597,7 @@ Public Module Utility
     Public Function IsEqual(Of T As Class)(ByVal value1 As T, ByVal value2 As T, ByVal defaultReturnValue As Boolean, ByVal compareDateOnly As Boolean) As Boolean
         IsEqual = defaultReturnValue
         If IsNotNothing(value1) = True AndAlso IsNotNothing(value2) = True Then
-            If compareDateOnly = True AndAlso TypeOf CType(CType(value1, Object), Object) Is DateTime AndAlso TypeOf CType(CType(value2, Object), Object) Is DateTime Then
+            If compareDateOnly = True AndAlso TypeOf CType(value1, Object) Is DateTime AndAlso TypeOf CType(value2, Object) Is DateTime Then
                 IsEqual = Date.Equals(CDate(CType(value1, Object)).Date, CDate(CType(value2, Object)).Date)
             Else
                 ' The comparison uses T's own Equals. For String this compares content ordinally,
@@ -641,8 +641,8 @@ Public Module Utility
     Public Function IsEqual(Of T As Structure)(ByVal value1 As Nullable(Of T), ByVal value2 As Nullable(Of T), ByVal defaultReturnValue As Boolean, ByVal compareDateOnly As Boolean) As Boolean
         IsEqual = defaultReturnValue
         If IsNotNothing(value1) = True AndAlso IsNotNothing(value2) = True Then
-            If compareDateOnly = True AndAlso TypeOf CType(CType(value1.Value, Object), Object) Is DateTime _
-                                              AndAlso TypeOf CType(CType(value2.Value, Object), Object) Is DateTime Then
+            If compareDateOnly = True AndAlso TypeOf CType(value1.Value, Object) Is DateTime _
+                                              AndAlso TypeOf CType(value2.Value, Object) Is DateTime Then
                 IsEqual = Date.Equals(CDate(CType(value1.Value, Object)).Date, CDate(CType(value2.Value, Object)).Date)
             Else
                 ' Nullable.Equals compares the underlying values once both are known to have one.
