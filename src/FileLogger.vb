@@ -8,14 +8,13 @@ Public Class FileLogger
 
 #Region " CONSTRUCTOR "
 
-    ''' "Instantiates a new logger object and assigns it the filename"
+    ''' <summary>Instantiates a new logger object and assigns it the filename</summary>
     Public Sub New(ByVal filename As String)
         ' Defaults to overwriting, so every new logger starts an empty file.
         Me.New(filename, True)
     End Sub
 
-    ''' "Instantiates a new logger object and assigns it the filename"
-
+    ''' <summary>Instantiates a new logger object and assigns it the filename</summary>
     Public Sub New(ByVal filename As String, ByVal overwriteExisting As Boolean)
         fFilename = filename
         ' Deletes an existing file at construction; with false, entries are appended after earlier
@@ -43,15 +42,13 @@ Public Class FileLogger
 
 #Region " METHODS "
 
-    ''' "Appends string to log file"
-
+    ''' <summary>Appends string to log file</summary>
     Public Sub Append(ByVal value As String)
         ' Timestamp is on by default.
         Append(value, True)
     End Sub
 
-    ''' "Appends string to log file optionally including a timestamp"
-
+    ''' <summary>Appends string to log file optionally including a timestamp</summary>
     Public Sub Append(ByVal value As String, ByVal includeTimeStamp As Boolean)
         SyncLock fSyncLock
             ' Append mode creates the file if it does not exist.
@@ -67,14 +64,12 @@ Public Class FileLogger
         End SyncLock
     End Sub
 
-    ''' "Appends default line terminator to log file optionally including a timestamp"
-
+    ''' <summary>Appends default line terminator to log file optionally including a timestamp</summary>
     Public Sub AppendLine()
         AppendLine(True)
     End Sub
 
-    ''' "Appends default line terminator to log file optionally including a timestamp"
-
+    ''' <summary>Appends default line terminator to log file optionally including a timestamp</summary>
     Public Sub AppendLine(ByVal includeTimeStamp As Boolean)
         SyncLock fSyncLock
             Using writer As New System.IO.StreamWriter(fFilename, True)
@@ -88,14 +83,12 @@ Public Class FileLogger
         End SyncLock
     End Sub
 
-    ''' "Appends string to log file followed by the default line terminator"
-
+    ''' <summary>Appends string to log file followed by the default line terminator</summary>
     Public Sub AppendLine(ByVal value As String)
         AppendLine(value, True)
     End Sub
 
-    ''' "Appends string to log file followed by the default line terminator optional timestamp"
-
+    ''' <summary>Appends string to log file followed by the default line terminator optional timestamp</summary>
     Public Sub AppendLine(ByVal value As String, ByVal includeTimeStamp As Boolean)
         SyncLock fSyncLock
             Using writer As New IO.StreamWriter(fFilename, True)

@@ -1,10 +1,9 @@
 Module Main
 
-    ''' "Main entry point into the Windows application"
-
+    ''' <summary>Main entry point into the Windows application</summary>
     <STAThread()>
     Public Sub Main(args() As String)
-        ' Registered before any mainDialog opens so failures show as a message box instead of the
+        ' Registered before any form opens so failures show as a message box instead of the
         ' default crash report.
         AddHandler AppDomain.CurrentDomain.UnhandledException, New UnhandledExceptionEventHandler(AddressOf unhandledException)
         AddHandler Application.ThreadException, New Threading.ThreadExceptionEventHandler(AddressOf threadException)
@@ -23,7 +22,7 @@ Module Main
         End If
 
         ' A cancelled dialog leaves filename as Nothing, and the program exits without showing the
-        ' mainDialog.
+        ' form.
         If IsSomething(filename) AndAlso IO.File.Exists(filename) Then
             Using mainDialog As New PrilaRoDialog(filename)
                 mainDialog.ShowDialog()
