@@ -272,9 +272,8 @@ Partial Public Class PrilaRoDialog
       ' off the other columns and stops it being attached twice. Removing a handler that is not
       ' attached does nothing.
       RemoveHandler e.Control.KeyPress, AddressOf onSortColumnKeyPress
-      ' Index 2 must stay the sort column if grid columns are reordered. The cast throws if that
-      ' column's editor is not a TextBox.
-      If ProgramTypesDataGridView.CurrentCell.ColumnIndex = 2 Then
+      ' The cast throws if the sort column's editor is not a TextBox.
+      If ProgramTypesDataGridView.CurrentCell.ColumnIndex = SortDataGridViewTextBoxColumn.Index Then
          AddHandler CType(e.Control, TextBox).KeyPress, AddressOf onSortColumnKeyPress
       End If
    End Sub

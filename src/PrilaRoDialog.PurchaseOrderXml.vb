@@ -358,10 +358,9 @@ Partial Public Class PrilaRoDialog
 					If My.Settings.SendToRenvetec Then
 						fFileLogger.AppendLine("Sending data to Renvetec" & IIf(My.Settings.UseTest, " - Test", ""))
 						Dim returnedXml As String = Nothing
-						' MAX_SIZE is 100 below Int32.MaxValue (2147483647 - 100). With the
-						' default buffered transfer mode, WCF requires MaxBufferSize to equal
-						' MaxReceivedMessageSize, so both are set from the same constant.
-						Const MAX_SIZE As Integer = 2147483547
+						' With the default buffered transfer mode, WCF requires MaxBufferSize to
+						' equal MaxReceivedMessageSize, so both are set from the same constant.
+						Const MAX_SIZE As Integer = Integer.MaxValue - 100
 
 						Dim binding As BasicHttpBinding = New BasicHttpBinding()
 						binding.OpenTimeout = TimeSpan.FromMinutes(30)

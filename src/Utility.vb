@@ -1553,7 +1553,7 @@ Public Module Utility
     Public Function MillimetersToInches(ByVal value As Double) As String
         ' The result is rounded to 6 places through Decimal and printed in the current culture.
         ' For example, 12.7 gives "0.5".
-        Return Round(CType(value / 25.4, Decimal), 6).ToString
+        Return Round(CType(value / MMInAnInch, Decimal), 6).ToString
     End Function
 
     ''' <summary>Get the millimeters converted into inches with fractional values</summary>
@@ -1573,7 +1573,7 @@ Public Module Utility
             ' Dividing by 25.4 in Double can leave a tiny error. The inches are rounded to 6
             ' places through Decimal before feet are split off, so a length that is a whole number
             ' of inches yields 0 inches and not a long fraction.
-            value = CType(Round(CType(Math.Abs(value / 25.4), Decimal), 6), Double)
+            value = CType(Round(CType(Math.Abs(value / MMInAnInch), Decimal), 6), Double)
             ' For example, 457.2 mm is 18 inches, so feet = 1 and inches = 6. With dash and marks
             ' the result is 1'-6", with marks only it is 1'6", and with neither it is 1 6.
             Dim feet As Integer = CType(Math.Truncate(value / 12), Integer)
@@ -1613,7 +1613,7 @@ Public Module Utility
     ''' <remarks></remarks>
     Public Function InchesToMillimeters(ByVal value As Double) As String
         ' The result is rounded to 6 places through Decimal. For example, 1.5 inches gives "38.1".
-        Return Round(CType(value * 25.4, Decimal), 6).ToString
+        Return Round(CType(value * MMInAnInch, Decimal), 6).ToString
     End Function
 
 #End Region '===================================================================================================================
