@@ -50,11 +50,11 @@ Partial Public Class PrilaRoDialog
                              .Take(1)
               Dim openingTypes = openingList.Select(Function(e) New With {
                                                       .IsPair = e.openingRow.Field(Of Boolean)("IsPair"),
-                                                      .OpeningType1 = e.openingRow.Field(Of String)("OpeningType")
+                                                      .OpeningType = e.openingRow.Field(Of String)("OpeningType")
                                                     })
               If (IsSomething(openingTypes)) Then
                 isPair = openingTypes(0).IsPair
-                openingType = openingTypes(0).OpeningType1
+                openingType = openingTypes(0).OpeningType
               End If
             End If
             ' For doors, a value is written only for pairs. The "DE" opening type becomes "E", and
